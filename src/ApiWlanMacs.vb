@@ -1,0 +1,46 @@
+''' <summary>
+''' Fills in Mac on each BSS entry in place and returns the same list object it was given.
+''' </summary>
+Public Class ApiWlanMacs
+    Dim WLANhandle As IntPtr
+    Dim WLANadapter As AddInterfaceEntry
+    Dim ListofSSIDs As List(Of AddBSSentry)
+    Dim AdapterGuid As Guid
+
+    Sub New(ByVal sWLANhandle As IntPtr, ByVal sWLANadapter As AddInterfaceEntry, ByVal sListofSSIDs As List(Of AddBSSentry))
+        MyBase.New()
+        WLANhandle = sWLANhandle
+        WLANadapter = sWLANadapter
+        ListofSSIDs = sListofSSIDs
+        AdapterGuid = sWLANadapter.Guid
+    End Sub
+
+    Function Handle() As List(Of AddBSSentry)
+        Try
+            If ExitOnWlan() Then Exit Try
+            If ExitOnAdapter() Then Exit Try
+            GetMacsAndQualities()
+        Catch ex As Exception
+            Dim myErrControl As New ErrControl(ex)
+            myErrControl.FormErCon()
+        End Try
+        Return ListofSSIDs
+    End Function
+
+    Private Sub GetMacsAndQualities()
+        For Each myItam As AddBSSentry In ListofSSIDs
+            ' Reading Mac first runs the entry's own lazy conversion. So the extra BSS query runs
+            ' only if that conversion yields Nothing.
+            If myItam.Mac Is Nothing Then
+                Dim myApiWlanMacs As New ApiWlanMac(WLANhandle, WLANadapter, myItam)
+                myItam.Mac = myApiWlanMacs.Handle()
+            End If
+        Next myItam
+    End Sub
+    Private Function ExitOnWlan() As Boolean
+        Return (WLANhandle = IntPtr.Zero)
+    End Function
+    Private Function ExitOnAdapter() As Boolean
+        Return (AdapterGuid = Nothing)
+    End Function
+End Class

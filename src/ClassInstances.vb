@@ -1,0 +1,7 @@
+''' <summary>
+''' Registry helpers take their computer name from FSMustHave.
+''' </summary>
+Module ClassInstances
+	Friend FSMustHave As New MustHave
+	Friend FSToolGeneral As New ToolGeneral
+End Module

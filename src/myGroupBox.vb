@@ -1,0 +1,18 @@
+Public Class myGroupBox
+    Inherits GroupBox
+
+    Dim myform As FormSecond
+    ''' <summary>
+    ''' The form is cached after the first successful lookup. The lookup throws if the host is not a
+    ''' FormSecond.
+    ''' </summary>
+    Public ReadOnly Property Form() As FormSecond
+        Get
+            If IsNothing(myform) Then myform = CType(Me.FindForm, FormSecond)
+            Return myform
+        End Get
+    End Property
+
+    Public FScs As New BuildControl(Me)
+
+End Class
