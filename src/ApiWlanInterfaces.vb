@@ -109,4 +109,14 @@ Partial Public Class ApiWlanInterfaces
     Return True
   End Function
 
+  Private ReadOnly Property InfoList As WindowsApi.WLAN_INTERFACE_INFO_LIST
+    Get
+      If InfoListListAsked = False Then
+        InfoListListAsked = True
+        myInfoList = New WindowsApi.WLAN_INTERFACE_INFO_LIST(Ptr)
+      End If
+      Return myInfoList
+    End Get
+  End Property
+
 End Class

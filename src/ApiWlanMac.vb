@@ -84,4 +84,13 @@ Partial Public Class ApiWlanMac
     Private Function ExitOnOutput() As Boolean
         Return (Not Output = WLANapiReturn.ERROR_SUCCESS)
     End Function
+    Private ReadOnly Property AvailableNetworkList() As WLAN_BSS_LIST
+        Get
+            If AvailableNetworkListAsked = False Then
+                AvailableNetworkListAsked = True
+                myAvailableNetworkList = New WLAN_BSS_LIST(Ptr)
+            End If
+            Return myAvailableNetworkList
+        End Get
+    End Property
 End Class

@@ -77,4 +77,13 @@ Partial Public Class ApiWlanNetworks
     Private Function ExitOnOutput() As Boolean
         Return (Not Output = WLANapiReturn.ERROR_SUCCESS)
     End Function
+    Private ReadOnly Property AvailableNetworkList() As WLAN_AVAILABLE_NETWORK_LIST
+        Get
+            If AvailableNetworkListAsked = False Then
+                AvailableNetworkListAsked = True
+                myAvailableNetworkList = New WLAN_AVAILABLE_NETWORK_LIST(Ptr)
+            End If
+            Return myAvailableNetworkList
+        End Get
+    End Property
 End Class

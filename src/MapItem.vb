@@ -157,22 +157,34 @@ Partial Public Class MapItem
   Private myRightUp As Point
   Private myLeftDown As Point
   Private myRightDown As Point
-  Public WriteOnly Property LeftUp As Point
+  Public Property LeftUp As Point
+    Get
+      Return myLeftUp
+    End Get
     Set(value As Point)
       myLeftUp = value
     End Set
   End Property
-  Public WriteOnly Property RightUp As Point
+  Public Property RightUp As Point
+    Get
+      Return myRightUp
+    End Get
     Set(value As Point)
       myRightUp = value
     End Set
   End Property
-  Public WriteOnly Property LeftDown As Point
+  Public Property LeftDown As Point
+    Get
+      Return myLeftDown
+    End Get
     Set(value As Point)
       myLeftDown = value
     End Set
   End Property
-  Public WriteOnly Property RightDown As Point
+  Public Property RightDown As Point
+    Get
+      Return myRightDown
+    End Get
     Set(value As Point)
       myRightDown = value
     End Set
@@ -253,9 +265,20 @@ Partial Public Class MapItem
   End Property
   Private myCenterPoint As Point
   Private myXaxisPoint As Point
-  Public WriteOnly Property CenterPoint As Point
+  Public Property CenterPoint As Point
+    Get
+      Return myCenterPoint
+    End Get
     Set(value As Point)
       myCenterPoint = value
+    End Set
+  End Property
+  Public Property XaxisPoint As Point
+    Get
+      Return myXaxisPoint
+    End Get
+    Set(value As Point)
+      myXaxisPoint = value
     End Set
   End Property
   Private myRadius As Double = -1

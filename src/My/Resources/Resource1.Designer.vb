@@ -74,6 +74,16 @@ Namespace My.Resources
         End Property
         
         '''<summary>
+        '''  Looks up a localized resource of type System.Drawing.Bitmap.
+        '''</summary>
+        Friend Shared ReadOnly Property meldedor_final() As System.Drawing.Bitmap
+            Get
+                Dim obj As Object = ResourceManager.GetObject("meldedor_final", resourceCulture)
+                Return CType(obj,System.Drawing.Bitmap)
+            End Get
+        End Property
+        
+        '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Icon similar to (Icon).
         '''</summary>
         Friend Shared ReadOnly Property messageerror() As System.Drawing.Icon
