@@ -512,13 +512,13 @@ Public Class ErrControl
     End Sub
     Public Sub DoWrite()
         ' The UI thread is recognised by its name, so it must be named Threads.strFrRootThread.
-        ' Other threads marshal to FrFormSecond and block until the message is handled. Before its
+        ' Other threads marshal to FrFirstFormSecond and block until the message is handled. Before its
         ' handle exists, nothing is shown.
         If Thread.CurrentThread.Name = Threads.strFrRootThread Then
             DoAll()
         Else
-            If Objects.FrFormSecond.IsHandleCreated Then
-                Objects.FrFormSecond.Invoke(New NotifyStreamData(AddressOf DoAll))
+            If Objects.FrFirstFormSecond.IsHandleCreated Then
+                Objects.FrFirstFormSecond.Invoke(New NotifyStreamData(AddressOf DoAll))
             End If
         End If
     End Sub
@@ -534,10 +534,10 @@ Public Class ErrControl
             If Thread.CurrentThread.Name = Threads.strFrRootThread Then
                 DoCursorToDefault()
             Else
-                If Objects.FrFormSecond IsNot Nothing Then
-                    If Objects.FrFormSecond.IsHandleCreated Then
-                        If Not Objects.FrFormSecond.IsDisposed Then
-                            Objects.FrFormSecond.Invoke(New NotifyStreamData(AddressOf DoCursorToDefault))
+                If Objects.FrFirstFormSecond IsNot Nothing Then
+                    If Objects.FrFirstFormSecond.IsHandleCreated Then
+                        If Not Objects.FrFirstFormSecond.IsDisposed Then
+                            Objects.FrFirstFormSecond.Invoke(New NotifyStreamData(AddressOf DoCursorToDefault))
                         End If
                     End If
                 End If

@@ -64,11 +64,10 @@ typedef struct { int has_adapter; char adapter[256]; AP aps[MAX_APS]; int naps; 
 
 static const GUID adapter_guid = {0x3f1c7a52, 0x9b2e, 0x4d61, {0x8a, 0x0f, 0x51, 0x6c, 0x2d, 0x94, 0x7e, 0x13}};
 
-typedef struct HANDLE_ { uint32_t magic; int open; WLAN_NOTIFICATION_CALLBACK callback; void *context; } HANDLE_;
+typedef struct HANDLE_ { uint32_t magic; int open, scans_done; WLAN_NOTIFICATION_CALLBACK callback; void *context; } HANDLE_;
 #define HANDLE_MAGIC 0x574c414eu
 
 static pthread_mutex_t lock = PTHREAD_MUTEX_INITIALIZER;
-static int scans_done;
 static void *blocks[4096];
 static int nblocks;
 
@@ -149,9 +148,10 @@ static uint32_t frequency_khz(int channel) {
     return (5000 + 5 * channel) * 1000u;
 }
 
-static int rssi_now(const AP *ap) {
+/* Each client handle hears the next RSSI of every access point after each of its own scans. */
+static int rssi_now(const AP *ap, const HANDLE_ *h) {
     pthread_mutex_lock(&lock);
-    int scan = scans_done > 0 ? scans_done - 1 : 0;
+    int scan = h->scans_done > 0 ? h->scans_done - 1 : 0;
     pthread_mutex_unlock(&lock);
     return ap->rssi[scan % ap->nrssi];
 }
@@ -242,7 +242,7 @@ static void *scan_thread(void *arg) {
     HANDLE_ *h = arg;
     usleep(500 * 1000);
     pthread_mutex_lock(&lock);
-    scans_done++;
+    h->scans_done++;
     WLAN_NOTIFICATION_CALLBACK callback = h->open ? h->callback : NULL;
     void *context = h->context;
     pthread_mutex_unlock(&lock);
@@ -280,7 +280,7 @@ uint32_t WlanGetAvailableNetworkList(void *handle, const GUID *guid, uint32_t fl
         WLAN_AVAILABLE_NETWORK *net = NULL;
         for (uint32_t j = 0; j < l->dwNumberOfItems && !net; j++)
             if (same_ssid(&l->Network[j].dot11Ssid, ap->ssid)) net = &l->Network[j];
-        uint32_t q = quality(rssi_now(ap));
+        uint32_t q = quality(rssi_now(ap, handle));
         if (net) {
             net->uNumberOfBssids++;
             if (q > net->wlanSignalQuality) net->wlanSignalQuality = q;
@@ -321,7 +321,7 @@ uint32_t WlanGetNetworkBssList(void *handle, const GUID *guid, const DOT11_SSID 
         memcpy(e->dot11Bssid, ap->bssid, 6);
         e->dot11BssType = 1;
         e->dot11BssPhyType = ap->phy;
-        e->lRssi = rssi_now(ap);
+        e->lRssi = rssi_now(ap, handle);
         e->uLinkQuality = quality(e->lRssi);
         e->bInRegDomain = 1;
         e->usBeaconPeriod = 100;
