@@ -26,7 +26,7 @@ Public Class AppInstallDate
 	''' </summary>
 	Private Function SetInstalledSubkeyValue(ByVal strKeyValue As Object) As Boolean
 		Try
-			RegistryKey.OpenRemoteBaseKey(hiveFrCurUser, ClassInstances.FSMustHave.ComputerName).CreateSubKey(strFrRegIsInstalled).SetValue(strFrCheckInstalled, strKeyValue, RegistryValueKind.QWord)
+			RegistryKey.OpenBaseKey(hiveFrCurUser, RegistryView.Default).CreateSubKey(strFrRegIsInstalled).SetValue(strFrCheckInstalled, strKeyValue, RegistryValueKind.QWord)
 			Return True
 		Catch ex As Exception
 			Dim objErCon As New ErrControl(ex)

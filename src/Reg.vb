@@ -54,7 +54,7 @@ Public Class Reg
 			If Not sBoolExistenceAlreadyChecked Then
 				If Not SubkeyExists(strComputer, regHive, strSubKey) Then Return String.Empty
 			End If
-			resultObject = RegistryKey.OpenRemoteBaseKey(regHive, strComputer).OpenSubKey(strSubKey).GetValue(strKey)
+			resultObject = RegistryKey.OpenBaseKey(regHive, RegistryView.Default).OpenSubKey(strSubKey).GetValue(strKey)
 			' The stored value is returned as text. A QWord comes back as its decimal digits.
 			If resultObject Is Nothing Then Return String.Empty
 			Return resultObject.ToString
@@ -72,7 +72,7 @@ Public Class Reg
 	Public Shared Function SubkeyExists(ByVal strComputer As String, ByVal sRegHive As RegistryHive, ByVal strSubKey As String) As Boolean
 		Dim objRegistryKey As Microsoft.Win32.RegistryKey = Nothing
 		Try
-			objRegistryKey = RegistryKey.OpenRemoteBaseKey(sRegHive, strComputer).OpenSubKey(strSubKey)
+			objRegistryKey = RegistryKey.OpenBaseKey(sRegHive, RegistryView.Default).OpenSubKey(strSubKey)
 			' Exit Try falls through to Return False. The Finally block still runs for the Return
 			' True path.
 			If objRegistryKey Is Nothing Then Exit Try
@@ -95,7 +95,7 @@ Public Class Reg
 	Public Shared Function SubkeyValueExists(ByVal strComputer As String, ByVal sRegHive As RegistryHive, ByVal strKey As String, ByVal strSubkey As String) As Boolean
 		Dim resultObject As Object
 		Try
-			resultObject = RegistryKey.OpenRemoteBaseKey(sRegHive, strComputer).OpenSubKey(strKey).GetValue(strSubkey)
+			resultObject = RegistryKey.OpenBaseKey(sRegHive, RegistryView.Default).OpenSubKey(strKey).GetValue(strSubkey)
 			If resultObject Is Nothing Then Exit Try
 			Return True
 		Catch ex As Exception
@@ -107,10 +107,10 @@ Public Class Reg
 
 	Public Shared Function CreateSubkey(ByVal strComputer As String, ByVal sRegHive As RegistryHive, ByVal strSubKey As String) As Boolean
 		Try
-			Dim objRegistryKey As Microsoft.Win32.RegistryKey = RegistryKey.OpenRemoteBaseKey(sRegHive, strComputer).OpenSubKey(strSubKey)
+			Dim objRegistryKey As Microsoft.Win32.RegistryKey = RegistryKey.OpenBaseKey(sRegHive, RegistryView.Default).OpenSubKey(strSubKey)
 			' Returns True whether the key was created or already existed. CreateSubKey also
 			' creates any missing intermediate keys.
-			If objRegistryKey Is Nothing Then RegistryKey.OpenRemoteBaseKey(sRegHive, strComputer).CreateSubKey(strSubKey)
+			If objRegistryKey Is Nothing Then RegistryKey.OpenBaseKey(sRegHive, RegistryView.Default).CreateSubKey(strSubKey)
 			Return True
 		Catch ex As Exception
 			Dim objErCon As New ErrControl(ex)
@@ -126,7 +126,7 @@ Public Class Reg
 	Public Shared Function SetSubkeyValue(ByVal strComputer As String, ByVal sRegHive As RegistryHive, ByVal strSubKey As String, ByVal strKey As String, ByVal strKeyOldValue As String, ByVal strKeyNewValue As String, ByVal strDnsDomain As String) As Boolean
 		Try
 			If strKeyOldValue = strKeyNewValue Then Exit Try
-			RegistryKey.OpenRemoteBaseKey(sRegHive, strComputer).CreateSubKey(strSubKey).SetValue(strKey, strKeyNewValue)
+			RegistryKey.OpenBaseKey(sRegHive, RegistryView.Default).CreateSubKey(strSubKey).SetValue(strKey, strKeyNewValue)
 			Return True
 		Catch ex As Exception
 			Dim objErCon As New ErrControl(ex)
@@ -138,7 +138,7 @@ Public Class Reg
 	Public Shared Function SetSubkeyValue(ByVal strComputer As String, ByVal sRegHive As RegistryHive, ByVal strSubKey As String, ByVal strKey As String, ByVal strKeyOldValue As String, ByVal strKeyNewValue As String) As Boolean
 		Try
 			If strKeyOldValue = strKeyNewValue Then Exit Try
-			RegistryKey.OpenRemoteBaseKey(sRegHive, strComputer).CreateSubKey(strSubKey).SetValue(strKey, strKeyNewValue)
+			RegistryKey.OpenBaseKey(sRegHive, RegistryView.Default).CreateSubKey(strSubKey).SetValue(strKey, strKeyNewValue)
 			Return True
 		Catch ex As Exception
 			Dim objErCon As New ErrControl(ex)
@@ -152,7 +152,7 @@ Public Class Reg
 	''' </summary>
 	Public Shared Function WriteSubkeyValue(ByVal strComputer As String, ByVal sRegHive As RegistryHive, ByVal strSubKey As String, ByVal strKey As String, ByVal strKeyValue As String) As Boolean
 		Try
-			RegistryKey.OpenRemoteBaseKey(sRegHive, strComputer).CreateSubKey(strSubKey).SetValue(strKey, strKeyValue)
+			RegistryKey.OpenBaseKey(sRegHive, RegistryView.Default).CreateSubKey(strSubKey).SetValue(strKey, strKeyValue)
 			Return True
 		Catch ex As Exception
 			Dim objErCon As New ErrControl(ex)
@@ -163,7 +163,7 @@ Public Class Reg
 
 	Public Shared Function WriteSubkey(ByVal strComputer As String, ByVal sRegHive As RegistryHive, ByVal strSubKey As String) As Boolean
 		Try
-			RegistryKey.OpenRemoteBaseKey(sRegHive, strComputer).CreateSubKey(strSubKey)
+			RegistryKey.OpenBaseKey(sRegHive, RegistryView.Default).CreateSubKey(strSubKey)
 			Return True
 		Catch ex As Exception
 			Dim objErCon As New ErrControl(ex)
@@ -178,7 +178,7 @@ Public Class Reg
 	''' </summary>
 	Public Shared Function RemoveSubkeyAction(ByVal strComputer As String, ByVal sRegHive As RegistryHive, ByVal strSubKey As String) As Boolean
 		Try
-			RegistryKey.OpenRemoteBaseKey(sRegHive, strComputer).DeleteSubKey(strSubKey)
+			RegistryKey.OpenBaseKey(sRegHive, RegistryView.Default).DeleteSubKey(strSubKey)
 			Return True
 		Catch ex As Exception
 			Dim objErCon As New ErrControl(ex)

@@ -5,6 +5,10 @@ Imports System.Threading
 ''' the stand-in adapter hearing the air written to a temporary file.
 ''' </summary>
 Friend Class StartUp
+    ''' <summary>
+    ''' The registration web service is reached through this proxy; nothing listens here by default.
+    ''' </summary>
+    Public Shared Proxy As String = "http://127.0.0.1:1"
     Public Form As Form1
     Public AirFile As String = IO.Path.GetTempFileName()
     Private UiThread As Thread
@@ -13,6 +17,7 @@ Friend Class StartUp
         WriteAir(strAir)
         Environment.SetEnvironmentVariable("WLANAPI_AIR", AirFile)
         ClassInstances.FSMustHave = New MustHave
+        Net.WebRequest.DefaultWebProxy = New Net.WebProxy(Proxy)
         Objects.FrFirstFormSecond = Nothing
         Form1ProgressBar.IsRun = False
         Form1ProgressBar.intCount = 0
