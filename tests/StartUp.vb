@@ -4,7 +4,7 @@ Imports System.Threading
 ''' Starts the program as My.Application does (Form1 as main form) on a UI thread of its own, with
 ''' the stand-in adapter hearing the air written to a temporary file.
 ''' </summary>
-Friend Class StartUp
+Public Class StartUp
     ''' <summary>
     ''' The registration web service is reached through this proxy; nothing listens here by default.
     ''' </summary>
@@ -57,6 +57,22 @@ Friend Class StartUp
     Public Sub OnUi(sAction As Action)
         Form.Invoke(sAction)
     End Sub
+
+    ''' <summary>
+    ''' For actions that open a modal box: returns at once, and the box is found with OpenWindow.
+    ''' </summary>
+    Public Sub OnUiLater(sAction As Action)
+        Form.BeginInvoke(sAction)
+    End Sub
+
+    Public Function OpenWindow(strTitle As String) As FormSecond
+        Dim sFound As FormSecond = Nothing
+        WaitFor(Function()
+                    sFound = Application.OpenForms.OfType(Of FormSecond).FirstOrDefault(Function(f) f.Text = strTitle AndAlso f.Visible)
+                    Return sFound IsNot Nothing
+                End Function, 20)
+        Return sFound
+    End Function
 
     Public ReadOnly Property Snapshot As FormSecond
         Get
