@@ -46,7 +46,8 @@ Public Class StartUp
             If Form IsNot Nothing AndAlso Form.IsHandleCreated AndAlso Not Form.IsDisposed Then
                 Try
                     If CBool(Form.Invoke(sCondition)) Then Return True
-                Catch ex As ObjectDisposedException
+                Catch ex As Exception
+                    ' Not built yet, or closed already.
                 End Try
             End If
             If Date.Now > Deadline Then Return False
