@@ -40,7 +40,7 @@ Partial Public Class ApiWlanBSentry
     End Sub
 
     Private Sub NetworkBssList()
-        For i As Integer = 0 To Data.NrOfBSSIds - 1
+        For i As Integer = 0 To AvailableNetworkList.dwNumberOfItems - 1
             NetworkBss(AvailableNetworkList.wlanArray(i))
         Next
     End Sub
@@ -81,7 +81,7 @@ Partial Public Class ApiWlanBSentry
     End Property
     Private Sub Close()
         If Ptr = IntPtr.Zero Then Exit Sub
-        WlanCloseHandle(Ptr, IntPtr.Zero)
+        WlanFreeMemory(Ptr)
     End Sub
     Private Function ExitOnWlan() As Boolean
         Return (WLANhandle = IntPtr.Zero)

@@ -51,10 +51,12 @@ Partial Public Class ApiWlanInterfaces
   Private Sub GetInfo()
     For i = 0 To InfoList.dwNumberofItems - 1
       ' Only interfaces whose autoconf query returns 0 are listed; any other result skips that
-      ' interface silently.
+      ' interface silently. The query's own buffer is freed at once, and Ptr keeps the list.
+      Dim DataPtr As IntPtr
       If WindowsApi.WlanQueryInterface(WLANhandle, _
           InfoList.wlanArray(i).InterfaceGuid, WindowsApi.WLAN_INTF_OPCODE.wlan_intf_opcode_autoconf_enabled, _
-          IntPtr.Zero, DataSize, Ptr, IntPtr.Zero) = 0 Then
+          IntPtr.Zero, DataSize, DataPtr, IntPtr.Zero) = 0 Then
+        WindowsApi.WlanFreeMemory(DataPtr)
 
         ' Select Case True takes the first flag that is True, so boolFrAllWifi wins over the other
         ' two. If all three are False, nothing is added.
@@ -97,7 +99,7 @@ Partial Public Class ApiWlanInterfaces
   ''' <remarks></remarks>
   Private Sub Close()
     If Ptr = IntPtr.Zero Then Exit Sub
-    WindowsApi.WlanCloseHandle(Ptr, IntPtr.Zero)
+    WindowsApi.WlanFreeMemory(Ptr)
   End Sub
   Private Function ExitOnWlan() As Boolean
     If WLANhandle = IntPtr.Zero Then Return True

@@ -40,9 +40,9 @@ Partial Public Class ApiWlanMac
     End Function
 
     Private Sub NetworkBssList()
-        ' The loop count comes from the network's reported BSSID count. Each pass overwrites Mac,
-        ' so the value returned comes from the last entry.
-        For i As Integer = 0 To Data.NrOfBSSIds - 1
+        ' The loop count comes from the returned list. Each pass overwrites Mac, so the value
+        ' returned comes from the last entry.
+        For i As Integer = 0 To AvailableNetworkList.dwNumberOfItems - 1
             Dim myConversions As New Conversions
             ' Lowercasing happens before Replace. Replace with Start 1 and Count 1 removes only
             ' the first separator, and the others remain.
@@ -57,14 +57,14 @@ Partial Public Class ApiWlanMac
         Get
             ' -1 means the query has not run yet, and later reads reuse the stored code.
             If myOutput = -1 Then
-                ' Always asks for infrastructure BSSs with security enabled, whatever type and
-                ' security the network entry reported.
+                ' Narrows the query to the BSS type and security setting that the
+                ' available-network entry reported.
                 myOutput =
                     WlanGetNetworkBssList(WLANhandle,
                                           Data.AdapterGuid,
                                           Data.SSID,
-                                          DOT11_BSS_TYPE.dot11_BSS_type_infrastructure,
-                                          True,
+                                          Data.Network.dot11BssType,
+                                          Data.Network.bSecurityEnabled,
                                           Nothing,
                                           Ptr)
             End If
@@ -73,7 +73,7 @@ Partial Public Class ApiWlanMac
     End Property
     Private Sub Close()
         If Ptr = IntPtr.Zero Then Exit Sub
-        WlanCloseHandle(Ptr, IntPtr.Zero)
+        WlanFreeMemory(Ptr)
     End Sub
     Private Function ExitOnWlan() As Boolean
         Return (WLANhandle = IntPtr.Zero)

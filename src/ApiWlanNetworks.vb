@@ -66,7 +66,7 @@ Partial Public Class ApiWlanNetworks
     End Property
     Private Sub Close()
         If Ptr = IntPtr.Zero Then Exit Sub
-        WlanCloseHandle(Ptr, IntPtr.Zero)
+        WlanFreeMemory(Ptr)
     End Sub
     Private Function ExitOnWlan() As Boolean
         Return (WLANhandle = IntPtr.Zero)

@@ -43,10 +43,11 @@ Public Class ApiWlanNotify
   ''' <param name="userData">Receives the value of the context, set by the client, which was passed to WLAN_NOTIFICATION_CALLBACK.</param>
   ''' <remarks></remarks>
   Private Sub WlanNotificationCallback(ByRef data As WindowsApi.WLAN_NOTIFICATION_DATA, ByVal userData As IntPtr)
-    ' Only code 7 raises ScanComplete, and the source is not checked. The callback runs on a
+    ' Only code 7 from the ACM source (scan complete) raises ScanComplete. The callback runs on a
     ' thread supplied by the WLAN service, not the UI thread, so handlers that touch forms must
     ' marshal the call themselves.
-    If data.NotificationCode = 7 Then
+    If data.NotificationSource = WindowsApi.WLAN_NOTIFICATION_SOURCE.Acm AndAlso data.NotificationCode = 7 Then
+      ScanCompleted = True
       ' The sender is always Nothing; the interface that finished is identified by the GUID in the
       ' event arguments.
       RaiseEvent ScanComplete(Nothing, New ScanCompleteEventArgs(data.interfaceGuid))

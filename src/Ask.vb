@@ -21,15 +21,12 @@ Public Class Ask
         'Save parameters
         Message = sMessage
         FromText = sFromText
+        IsWithLink = False
 
         'Call the messagebox
         Call DoMessageBox()
     End Sub
 
-    ''' <summary>
-    ''' The two-argument overload does not reset IsWithLink, so a link set by an earlier call on the
-    ''' same instance stays visible.
-    ''' </summary>
     Public Sub AskMessageBox(ByVal sMessage As String, ByVal sFromText As String, ByVal sIsWithLink As Boolean)
         'Save parameters
         Message = sMessage
@@ -96,6 +93,7 @@ Public Class Ask
 
             'Show the form
             Dim dr As DialogResult = frm.ShowDialog(Nothing)
+            frm.Dispose()
 
         Catch ex As Exception
             'Call error handling

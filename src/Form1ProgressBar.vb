@@ -11,7 +11,7 @@ Public Class Form1ProgressBar
     End Sub
 
     ''' <summary>
-    ''' Does nothing once IsRun is set or the count has passed the total.
+    ''' Does nothing once IsRun is set or the count has reached the total.
     ''' </summary>
     Public Sub ProgressAndMessage(strMessage As String)
         Dim ExitDone As Boolean = ExitOnDone()
@@ -71,7 +71,7 @@ Public Class Form1ProgressBar
     End Function
 
     Private Function ExitOnTooBig() As Boolean
-        If intCount > intTotalMessages = False Then Exit Function
+        If intCount >= intTotalMessages = False Then Exit Function
         Return True
     End Function
 

@@ -358,7 +358,7 @@ Partial Public Class FormSecond
             Exit Sub
         End If
 
-        'Free memory
+        'Close the WLAN handle
         Call CloseWLANhandler()
         Form1.Close()
     End Sub
@@ -369,7 +369,6 @@ Partial Public Class FormSecond
             Exit Sub
         End If
 
-        Call WindowsApi.WlanFreeMemory(ClassInstances.FSMustHave.WLANhandle)
         Call WindowsApi.WlanCloseHandle(ClassInstances.FSMustHave.WLANhandle, IntPtr.Zero)
     End Sub
 #End Region

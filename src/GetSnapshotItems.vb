@@ -88,7 +88,7 @@ Public Class GetSnapshotItems
     '*****************WHEN PRESSING GENERATE SNAPSHOTS, IT STARTS TO COUNT IN DOAHANDLE!!!**************************
     Private Sub WlanNotificationCallback(ByRef data As WLAN_NOTIFICATION_DATA, ByVal userData As IntPtr)
         Try
-            If data.NotificationCode <> 7 Then
+            If data.NotificationSource <> WLAN_NOTIFICATION_SOURCE.Acm OrElse data.NotificationCode <> 7 Then
                 Return
             End If
 

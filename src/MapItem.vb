@@ -62,11 +62,12 @@ Partial Public Class MapItem
   End Sub
   ''' <summary>
   ''' AddMe gives the item a new ID from its new root, while MoveMe keeps the old one. Root is
-  ''' cached on the first successful lookup and is not refreshed by either call.
+  ''' cached on the first successful lookup; AddMe drops it so the new root is looked up.
   ''' </summary>
   Public Sub AddMe(sParent As MapItem)
     Me.RemoveMeFromParent()
     Parent = sParent
+    myRoot = Nothing
     Me.AddAndIDme()
   End Sub
   Public Sub AddAndIDme()
@@ -490,10 +491,10 @@ Partial Public Class MapItem
     End Get
   End Property
   ''' <summary>
-  ''' The walk stops at the first Country ancestor, which is left out. If no Country ancestor
-  ''' exists, reaching a Nothing parent throws a NullReferenceException.
+  ''' The walk stops at the first Country ancestor, which is left out, or at the top.
   ''' </summary>
   Private Sub AddCanonicalCityParent(sParent As MapItem)
+    If sParent Is Nothing Then Exit Sub
     If sParent.IsCountry = True Then Exit Sub
     myCanonicalCityLocation = sParent.Name & SymbolsCharacter.strFrCharBackSlash & myCanonicalCityLocation
     AddCanonicalCityParent(sParent.Parent)

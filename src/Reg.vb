@@ -110,7 +110,8 @@ Public Class Reg
 			Dim objRegistryKey As Microsoft.Win32.RegistryKey = RegistryKey.OpenBaseKey(sRegHive, RegistryView.Default).OpenSubKey(strSubKey)
 			' Returns True whether the key was created or already existed. CreateSubKey also
 			' creates any missing intermediate keys.
-			If objRegistryKey Is Nothing Then RegistryKey.OpenBaseKey(sRegHive, RegistryView.Default).CreateSubKey(strSubKey)
+			If objRegistryKey Is Nothing Then objRegistryKey = RegistryKey.OpenBaseKey(sRegHive, RegistryView.Default).CreateSubKey(strSubKey)
+			objRegistryKey.Close()
 			Return True
 		Catch ex As Exception
 			Dim objErCon As New ErrControl(ex)

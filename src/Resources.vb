@@ -435,7 +435,7 @@ Friend Module SystemConstants
     Public Const API_FAILURE As Long = 0
     Public Const STARTF_USESHOWWINDOW As Long = &H1
     Public Const SW_HIDE As Long = 0
-    Public Const SW_SHOW As Long = 1
+    Public Const SW_SHOW As Long = 5
 
     'KeyEvent Messages ------------------------------
     Public Const KEYEVENTF_EXTENDEDKEY As Integer = 1
@@ -573,7 +573,7 @@ Friend Module ObjectTypes
     Friend strFrObjTypeClassStore As String = "classstore"
     Friend strFrObjTypenTFRSSettings As String = "ntfrssettings"
     Friend strFrObjTypefTDfs As String = "ftdfs"
-    Friend strFrObjTypenTFRSReplicaSet As String = "nnfrsreplicaset"
+    Friend strFrObjTypenTFRSReplicaSet As String = "ntfrsreplicaset"
     Friend strFrObjTypelinkTrackObjectMoveTable As String = "linktrackobjectmovetable"
     Friend strFrObjTypeipsecFilter As String = "ipsecfilter"
     Friend strFrObjTypeipsecNegotiationPolicy As String = "ipsecnegotiationpolicy"

@@ -348,7 +348,7 @@ Public Class MustHavePost
     Private Sub DoPostEmail(ByVal strEmail As String)
         If Not IsConnected Then Exit Sub
         Dim request As HttpWebRequest = PostRequest(strEmail)
-        request.GetResponse()
+        request.GetResponse().Close()
     End Sub
 
     Private ReadOnly Property PostRequest(ByVal strEmail As String) As HttpWebRequest
@@ -360,9 +360,8 @@ Public Class MustHavePost
     Dim myPostAddress As Uri
     Private ReadOnly Property PostAddress(ByVal strEmail As String) As Uri
         Get
-            ' Built on the first call and kept, so later calls with a different address reuse the
-            ' first one. The e-mail is wrapped in double quotes.
-            If myPostAddress Is Nothing Then myPostAddress = New Uri(UrlStrings.strFrUrlPost + SystemAspx.strFrGetEmailPost + """" + strEmail + """" + SystemAspx.strFrGetToolTypePost + ClassInstances.FSToolGeneral.ProductName + SymbolsCharacter.strFrCharSpace + ClassInstances.FSMustHave.SystemVersion + SystemAspx.strFrGetToolTypeVersion + Startup.strFrAppVersion)
+            ' Built anew on every call, for the address given. The e-mail is wrapped in double quotes.
+            myPostAddress = New Uri(UrlStrings.strFrUrlPost + SystemAspx.strFrGetEmailPost + """" + strEmail + """" + SystemAspx.strFrGetToolTypePost + ClassInstances.FSToolGeneral.ProductName + SymbolsCharacter.strFrCharSpace + ClassInstances.FSMustHave.SystemVersion + SystemAspx.strFrGetToolTypeVersion + Startup.strFrAppVersion)
             Return myPostAddress
         End Get
     End Property
@@ -379,7 +378,7 @@ Public Class MustHavePost
     Private Sub DoPostCancel()
         If Not IsConnected Then Exit Sub
         Dim request As HttpWebRequest = CancelRequest
-        request.GetResponse()
+        request.GetResponse().Close()
     End Sub
 
     Private ReadOnly Property CancelRequest() As HttpWebRequest

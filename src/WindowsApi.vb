@@ -17,6 +17,7 @@ Public Module WindowsApi
 
     Public Enum WLAN_NOTIFICATION_SOURCE As UInteger
         None = 0
+        Acm = &H8
         All = &HFFFF
     End Enum
 

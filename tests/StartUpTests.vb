@@ -48,6 +48,20 @@ Public Class StartUpTests
     End Sub
 
     <Fact>
+    Public Sub ProgressStopsOnceTheCountReachesTheTotal()
+        Form1ProgressBar.IsRun = False
+        Form1ProgressBar.intTotalMessages = 6
+        Form1ProgressBar.intCount = 6
+        Try
+            Call New Form1ProgressBar().ProgressAndMessage(StartUpMessages.strFrGatheringUserandComputerinformation)
+            Assert.Equal(6, Form1ProgressBar.intCount)
+            Assert.Equal(0, My.Forms.Form1.ProgressBar1.Value)
+        Finally
+            My.Forms.Form1 = Nothing
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub WithoutAdapterTheOkButtonEndsTheProgram()
         Dim sRun As New StartUp("ap | Lonely | 00:00:00:00:00:01 | 1 | -40 | OPEN | NONE | ERP")
         Assert.True(sRun.WaitFor(Function() sRun.Form.Button1.Visible, 20))
