@@ -1,6 +1,3 @@
-Imports WifiChannelPicker.PropertyInstances
-Imports WifiChannelPicker.UiCreation
-
 Partial Public Class FormSecond
     Inherits System.Windows.Forms.Form
 

@@ -1,6 +1,4 @@
 Imports System.ComponentModel
-Imports WifiChannelPicker.PropertyInstances
-Imports WifiChannelPicker.UiCreation
 
 
 #Region "Form"
