@@ -32,13 +32,13 @@ Public Class AddBSSentry
     Public Property Mac() As String
         Get
             If myMac Is Nothing Then
-                Dim ggf = New Conversions
+                Dim myConversions = New Conversions
                 ' Replace with Start 1 and Count 1 removes only the first separator from the
                 ' lowercased text. The setter lets ApiWlanMacs store a value that is returned
                 ' instead.
-                myMac = Replace(ggf.ConvertGuidToOctectString(BSS_ENTRY.dot11Bssid.ucDot11MacAddress,
-                                                              SymbolsCharacter.strFrCharDoublePoint) _
-                                                                  .ToLowerInvariant(),
+                myMac = Replace(myConversions.ConvertGuidToOctetString(BSS_ENTRY.dot11Bssid.ucDot11MacAddress,
+                                                                       SymbolsCharacter.strFrCharDoublePoint) _
+                                                                           .ToLowerInvariant(),
                                 SymbolsCharacter.strFrCharDoublePoint,
                                 String.Empty, 1, 1)
             End If

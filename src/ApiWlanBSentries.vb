@@ -29,13 +29,13 @@ Public Class ApiWlanBSentries
     End Function
 
     Private Sub GetMacsAndQualities()
-        For Each myItam As AddNetworkEntry In ListofSSIDs
+        For Each myItem As AddNetworkEntry In ListofSSIDs
             ' Every ApiWlanBSentry gets the same NewList and appends to it, so results follow
             ' network order. ApiWlanBSentry catches its own exceptions, so one failing network
             ' does not stop the loop.
-            Dim myApiWlanBSentry As New ApiWlanBSentry(WLANhandle, WLANadapter, myItam, NewList)
+            Dim myApiWlanBSentry As New ApiWlanBSentry(WLANhandle, WLANadapter, myItem, NewList)
             myApiWlanBSentry.Handle()
-        Next myItam
+        Next myItem
     End Sub
     Private Function ExitOnWlan() As Boolean
         Return (WLANhandle = IntPtr.Zero)

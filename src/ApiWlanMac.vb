@@ -46,9 +46,9 @@ Partial Public Class ApiWlanMac
             Dim myConversions As New Conversions
             ' Lowercasing happens before Replace. Replace with Start 1 and Count 1 removes only
             ' the first separator, and the others remain.
-            Mac = Replace(myConversions.ConvertGuidToOctectString(AvailableNetworkList.wlanArray(i).dot11Bssid.ucDot11MacAddress,
-                                                                  SymbolsCharacter.strFrCharDoublePoint) _
-                                                                       .ToLowerInvariant(),
+            Mac = Replace(myConversions.ConvertGuidToOctetString(AvailableNetworkList.wlanArray(i).dot11Bssid.ucDot11MacAddress,
+                                                                 SymbolsCharacter.strFrCharDoublePoint) _
+                                                                      .ToLowerInvariant(),
                           SymbolsCharacter.strFrCharDoublePoint,
                           String.Empty, 1, 1)
         Next

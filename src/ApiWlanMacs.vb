@@ -28,14 +28,14 @@ Public Class ApiWlanMacs
     End Function
 
     Private Sub GetMacsAndQualities()
-        For Each myItam As AddBSSentry In ListofSSIDs
+        For Each myItem As AddBSSentry In ListofSSIDs
             ' Reading Mac first runs the entry's own lazy conversion. So the extra BSS query runs
             ' only if that conversion yields Nothing.
-            If myItam.Mac Is Nothing Then
-                Dim myApiWlanMacs As New ApiWlanMac(WLANhandle, WLANadapter, myItam)
-                myItam.Mac = myApiWlanMacs.Handle()
+            If myItem.Mac Is Nothing Then
+                Dim myApiWlanMac As New ApiWlanMac(WLANhandle, WLANadapter, myItem)
+                myItem.Mac = myApiWlanMac.Handle()
             End If
-        Next myItam
+        Next myItem
     End Sub
     Private Function ExitOnWlan() As Boolean
         Return (WLANhandle = IntPtr.Zero)

@@ -27,12 +27,12 @@ Public Class ApiWlanScanItems
     End Sub
 
     Private Sub GetMacsAndQualities()
-        For Each myItam As AddNetworkEntry In ListofSSIDs
+        For Each myItem As AddNetworkEntry In ListofSSIDs
             ' Each item's own adapter is passed on, while the guards only checked the
             ' constructor's adapter. The per-item results are not collected here.
-            Dim myApiWlanScanItem As New ApiWlanScanItem(WLANhandle, myItam.WLANadapter, myItam)
+            Dim myApiWlanScanItem As New ApiWlanScanItem(WLANhandle, myItem.WLANadapter, myItem)
             myApiWlanScanItem.Handle()
-        Next myItam
+        Next myItem
     End Sub
     Private Function ExitOnWlan() As Boolean
         Return (WLANhandle = IntPtr.Zero)

@@ -54,7 +54,7 @@ Public Class Conversions
     ''' Each byte becomes a backslash plus two hex digits, in the order the array is given. A null
     ''' array shows an error and returns an empty string.
     ''' </summary>
-    Public Function ConvertGuidToOctectString(ByVal sGuid As [Byte]()) As String
+    Public Function ConvertGuidToOctetString(ByVal sGuid As [Byte]()) As String
         Dim strOut As String = String.Empty
         Try
             For Each b As [Byte] In sGuid
@@ -67,7 +67,7 @@ Public Class Conversions
         Return strOut
     End Function
 
-    Public Function ConvertGuidToOctectString(ByVal sGuid As [Byte](), ByVal strDelimiter As String) As String
+    Public Function ConvertGuidToOctetString(ByVal sGuid As [Byte](), ByVal strDelimiter As String) As String
         Dim strOut As String = String.Empty
         Try
             For Each b As [Byte] In sGuid
@@ -80,7 +80,7 @@ Public Class Conversions
         Return strOut
     End Function
 
-    Public Function ConvertGuidToOctectString(ByVal sGuid As Guid, ByVal strDelimiter As String) As String
+    Public Function ConvertGuidToOctetString(ByVal sGuid As Guid, ByVal strDelimiter As String) As String
         Dim strOut As String = String.Empty
 
         Try
@@ -110,7 +110,7 @@ Public Class Conversions
         Return strOut
     End Function
 
-    Public Function ConvertGuidToOctectString(ByVal sGuid As Guid) As String
+    Public Function ConvertGuidToOctetString(ByVal sGuid As Guid) As String
         Dim strOut As String = String.Empty
         Try
             For Each b As Byte In sGuid.ToByteArray()

@@ -60,9 +60,9 @@ Public Class FormMapsCreateSnapshot
             ' Finally always clears the flag; the Catch swallows the error so a failed uncheck
             ' never reaches the user.
             IsDontRun = True
-            For Each ITem As myListviewItemSnapshotItem In Form.myListviewSnapshotItem1.Items
-                If ITem.Index <> e.Index Then
-                    ITem.Checked = False
+            For Each Item As myListviewItemSnapshotItem In Form.myListviewSnapshotItem1.Items
+                If Item.Index <> e.Index Then
+                    Item.Checked = False
                 End If
             Next
         Catch ex As Exception
@@ -113,16 +113,16 @@ Public Class FormMapsCreateSnapshot
     End Sub
 
     Private Sub LoadData()
-        For Each ITem As myListviewItemSnapshotItem In Form.myListviewSnapshotItem1.Items
+        For Each Item As myListviewItemSnapshotItem In Form.myListviewSnapshotItem1.Items
             ' The checked item is kept whatever its band and ExitOnNotTwoGig rejects it
             ' afterwards; unchecked items count only if on 2.4 GHz.
-            If ITem.Checked Then
-                Lists.FrListOfMyAccessPoints.Add(ITem.Data)
+            If Item.Checked Then
+                Lists.FrListOfMyAccessPoints.Add(Item.Data)
                 Continue For
             End If
 
-            If ITem.Data.IsTwoGig Then
-                Lists.FrListOfOtherAccessPoints.Add(ITem.Data)
+            If Item.Data.IsTwoGig Then
+                Lists.FrListOfOtherAccessPoints.Add(Item.Data)
             End If
         Next
     End Sub

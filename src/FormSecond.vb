@@ -52,7 +52,7 @@ Partial Public Class FormSecond
             Call BuildItemCollection() 'Needs to be before build instance.
 
             'Build Item
-            Call BuilItem()
+            Call BuildItem()
 
             'Build Classes
             Call BuildClasses()
@@ -110,7 +110,7 @@ Partial Public Class FormSecond
         ItemCollection = AskingForm.ItemCollection
     End Sub
 
-    Private Sub BuilItem()
+    Private Sub BuildItem()
         If AskingForm Is Nothing Then
             Exit Sub
         End If
@@ -357,11 +357,11 @@ Partial Public Class FormSecond
         End If
 
         'Close the WLAN handle
-        Call CloseWLANhandler()
+        Call CloseWLANhandle()
         Form1.Close()
     End Sub
 
-    Private Sub CloseWLANhandler()
+    Private Sub CloseWLANhandle()
         ' Nothing to free when no WLAN handle was opened.
         If ClassInstances.FSMustHave.myWLANhandle = IntPtr.Zero Then
             Exit Sub

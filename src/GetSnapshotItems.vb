@@ -73,10 +73,10 @@ Public Class GetSnapshotItems
     End Sub
 
     Private Sub ClearProps()
-        ' Dropping both caches makes the next read of ListofBSIDs query fresh data, so each scan
+        ' Dropping both caches makes the next read of ListOfBSSIDs query fresh data, so each scan
         ' is counted once. This must happen before ScanAll.
         myListOfNetworks = Nothing
-        myListofBSIDs = Nothing
+        myListOfBSSIDs = Nothing
     End Sub
 
     Private Sub ScanAll()
@@ -141,17 +141,17 @@ Public Class GetSnapshotItems
         End Get
     End Property
 
-    Private myListofBSIDs As List(Of AddBSSentry)
-    Public ReadOnly Property ListofBSIDs() As List(Of AddBSSentry)
+    Private myListOfBSSIDs As List(Of AddBSSentry)
+    Public ReadOnly Property ListOfBSSIDs() As List(Of AddBSSentry)
         Get
             ' Built from ListOfNetworks, so the two caches are filled and cleared together.
-            If myListofBSIDs Is Nothing Then myListofBSIDs = (New ApiWlanBSentries(FSMustHave.WLANhandle, FSMustHave.WLANadapter, ListOfNetworks)).Handle
-            Return myListofBSIDs
+            If myListOfBSSIDs Is Nothing Then myListOfBSSIDs = (New ApiWlanBSentries(FSMustHave.WLANhandle, FSMustHave.WLANadapter, ListOfNetworks)).Handle
+            Return myListOfBSSIDs
         End Get
     End Property
 
     Private Sub DoAccessPoints()
-        For Each item In ListofBSIDs
+        For Each item In ListOfBSSIDs
             DoItem(item)
         Next
     End Sub

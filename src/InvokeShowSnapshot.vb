@@ -65,7 +65,7 @@ Public Class InvokeShowSnapshot
             tAverage += NewSignal
         Next
         tAverage /= sListOfSignals.Count
-        Return tAverage >= Snapshotting.inFrMinimalSignalStrength
+        Return tAverage >= Snapshotting.intFrMinimalSignalStrength
     End Function
 
     Private Sub SetOrder()
@@ -76,7 +76,7 @@ Public Class InvokeShowSnapshot
     End Sub
 
     Private Sub SetLabel()
-        Form.myToolStripStatusLabel1.DispayText(Lview)
+        Form.myToolStripStatusLabel1.DisplayText(Lview)
     End Sub
     Private Sub SetProgress()
         ' For example, scan 3 of 5 gives 60.

@@ -44,7 +44,7 @@ Module MiscStrings
 	Friend strFrMiscSlashDCsmall As String = "/dc="
 	Friend strFrMiscDoubleStripeSpace As String = "-- "
 	Friend strFrMiscCommaSpace As String = ", "
-	Friend strFrMiscEightStarts As String = "********"
+	Friend strFrMiscEightStars As String = "********"
 	''' <summary>
 	''' Same value as strFrMiscTriplewpoint. Changing one does not change the other.
 	''' </summary>
@@ -54,25 +54,25 @@ Module MiscStrings
 	''' </summary>
 	Friend strFrMiscBackSlash As String = "\"
 	Friend strFrMiscBackSlashComma As String = "\,"
-	Friend strFrMischBackSlashEquals As String = "\="
+	Friend strFrMiscBackSlashEquals As String = "\="
 	Friend strFrMiscOUlarge As String = "OU"
 	Friend strFrMiscOUsmall As String = "ou"
 	Friend strFrMiscSMTPLargeDP As String = "SMTP:"
-	Friend strFrMischX400LargeDP As String = "X400:"
+	Friend strFrMiscX400LargeDP As String = "X400:"
 	Friend strFrMiscSMTPSmallDP As String = "smtp:"
-	Friend strFrMischX400SmallDP As String = "x400:"
-	Friend strFrMischRubble1 As String = "^*&%!!"
+	Friend strFrMiscX400SmallDP As String = "x400:"
+	Friend strFrMiscRubble1 As String = "^*&%!!"
 	Friend strFrMiscDExclamation As String = "!!"
-	Friend strFrMischRubble2 As String = "^*&%"
+	Friend strFrMiscRubble2 As String = "^*&%"
 	Friend strFrMiscSlashBackSlash As String = "\/"
 	Friend strFrMiscRubble3 As String = "@#$"
 	Friend strFrMiscRubble4 As String = "$#@"
 	Friend strFrMiscTripleRoof As String = "^^^"
 	''' <summary>
-	''' The leading space is part of the value: 5 &amp; strFrMiscPasswordsRemebered gives "5
+	''' The leading space is part of the value: 5 &amp; strFrMiscPasswordsRemembered gives "5
 	''' passwords remembered".
 	''' </summary>
-	Friend strFrMiscPasswordsRemebered As String = " passwords remembered"
+	Friend strFrMiscPasswordsRemembered As String = " passwords remembered"
 	Friend strFrMisccharacters As String = " characters"
 	Friend strFrMiscattempts As String = " attempts"
 	Friend strFrMiscBuiltinBackSlash As String = "builtin\"

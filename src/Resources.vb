@@ -725,7 +725,7 @@ Friend Module ImageKeys
     Friend strFrImgKeyPortListening As String = "portlistening" & strFrImgKeyDotGif
     Friend strFrImgKeyPortBlocked As String = "portblocked" & strFrImgKeyDotGif
     Friend strFrImgKeyPortUnknown As String = "portunknown" & strFrImgKeyDotGif
-    Friend strFrImagKeyAccessPointRed As String = "accesspointred" & strFrImgKeyDotGif
-    Friend strFrImagKeyAccessPointGreen As String = "accesspointgreen" & strFrImgKeyDotGif
-    Friend strFrImagKeyAccessPointOrange As String = "accesspointorange" & strFrImgKeyDotGif
+    Friend strFrImgKeyAccessPointRed As String = "accesspointred" & strFrImgKeyDotGif
+    Friend strFrImgKeyAccessPointGreen As String = "accesspointgreen" & strFrImgKeyDotGif
+    Friend strFrImgKeyAccessPointOrange As String = "accesspointorange" & strFrImgKeyDotGif
 End Module

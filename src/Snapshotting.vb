@@ -10,6 +10,6 @@ Module Snapshotting
 	Friend boolFrUsbWifi As Boolean = False
 	Friend intFrSnapshotSleep As Integer = 500
 	Friend intFrMinimumNrOfPoints As Integer = 3
-	Friend inFrMinimalSignalStrength As Integer = 10
+	Friend intFrMinimalSignalStrength As Integer = 10
 
 End Module

@@ -29,11 +29,11 @@ Public Class myListviewItemSnapshotItem
 		' Above 75 is green, above 25 up to 75 is orange, and the rest is red. So 75 itself is
 		' orange and 25 is red.
 		If Data.Signal > 75 Then
-			Me.ImageKey = ImageKeys.strFrImagKeyAccessPointGreen
+			Me.ImageKey = ImageKeys.strFrImgKeyAccessPointGreen
 		ElseIf Me.Data.Signal > 25 Then
-			Me.ImageKey = ImageKeys.strFrImagKeyAccessPointOrange
+			Me.ImageKey = ImageKeys.strFrImgKeyAccessPointOrange
 		Else
-			Me.ImageKey = ImageKeys.strFrImagKeyAccessPointRed
+			Me.ImageKey = ImageKeys.strFrImgKeyAccessPointRed
 		End If
 	End Sub
 

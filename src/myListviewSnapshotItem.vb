@@ -60,7 +60,7 @@ Public Class myListviewSnapshotItem
     ''' </summary>
     Public Function TakeSnapshot() As MapItem
         Try
-            ReinStantiateSnapshot()
+            ReinstantiateSnapshot()
             OrderSnapshot()
             AddToSnapshot()
         Catch ex As Exception
@@ -68,7 +68,7 @@ Public Class myListviewSnapshotItem
         End Try
         Return Snapshot
     End Function
-    Private Sub ReinStantiateSnapshot()
+    Private Sub ReinstantiateSnapshot()
         Snapshot = New MapItem(ObjectTypes.strFrObjTypeSnapshot)
         Snapshot.ListOfAccessPoints = New List(Of AddAccessPoint)
     End Sub

@@ -2,11 +2,11 @@ Public Class myToolStripStatusLabel
     Inherits ToolStripStatusLabel
 
 
-    Public Sub DispayText(ByVal sListView As myListviewSnapshotItem)
-		DispayText(sListView.Items.Count)
+    Public Sub DisplayText(ByVal sListView As myListviewSnapshotItem)
+		DisplayText(sListView.Items.Count)
 	End Sub
 
-    Private Sub DispayText(ByVal sCount As Integer)
+    Private Sub DisplayText(ByVal sCount As Integer)
 		Try
 			' Zero uses the plural text and one uses the singular. A count below zero matches no
 			' case and leaves the text unchanged.
