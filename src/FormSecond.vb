@@ -172,18 +172,18 @@ Partial Public Class FormSecond
         ClientSize = New System.Drawing.Size(600, 430)
         MinimumSize = New Size(600, 430)
         '********************************************************************************************
-        myGroupbox1.FScs.SetControl(New Point(0, 33), New Size(600, 70), AnchStyles.TopLeftRight,
-                                    InterfaceTexts.strFrInterfaceDescription, Drawing.FontStyle.Bold)
+        myGroupbox1.BuildControl.SetControl(New Point(0, 33), New Size(600, 70), AnchStyles.TopLeftRight,
+                                            InterfaceTexts.strFrInterfaceDescription, Drawing.FontStyle.Bold)
 
-        myLabel1.FScs.SetControl(New Point(20, 21), New Size(560, 30), AnchStyles.TopBottomLeftRight)
+        myLabel1.BuildControl.SetControl(New Point(20, 21), New Size(560, 30), AnchStyles.TopBottomLeftRight)
 
-        myListviewSnapshotItem1.FScs.SetControl(New Point(0, 110), New Size(600, 230), AnchStyles.TopBottomLeftRight)
-        myProgressBar1.FScs.SetControl(New Point(0, 340), New Size(600, 10), AnchStyles.BottomLeftRight)
+        myListviewSnapshotItem1.BuildControl.SetControl(New Point(0, 110), New Size(600, 230), AnchStyles.TopBottomLeftRight)
+        myProgressBar1.BuildControl.SetControl(New Point(0, 340), New Size(600, 10), AnchStyles.BottomLeftRight)
 
-        myLinkLabel1.FScs.SetControl(New Point(50, 370), New Size(150, 12), AnchStyles.BottomLeft, TextsMenu.strFrMenuWifiGroundRules)
-        myButton1.FScs.SetControl(New Point(270, 365), New Size(100, 23), AnchStyles.BottomRight, InterfaceTexts.strFrInterfaceRefresh)
-        myButton2.FScs.SetControl(New Point(375, 365), New Size(100, 23), AnchStyles.BottomRight, InterfaceTexts.strFrInterfaceEvaluate)
-        myButton3.FScs.SetControl(New Point(480, 365), New Size(100, 23), AnchStyles.BottomRight, InterfaceTexts.strFrInterfaceCancel)
+        myLinkLabel1.BuildControl.SetControl(New Point(50, 370), New Size(150, 12), AnchStyles.BottomLeft, TextsMenu.strFrMenuWifiGroundRules)
+        myButton1.BuildControl.SetControl(New Point(270, 365), New Size(100, 23), AnchStyles.BottomRight, InterfaceTexts.strFrInterfaceRefresh)
+        myButton2.BuildControl.SetControl(New Point(375, 365), New Size(100, 23), AnchStyles.BottomRight, InterfaceTexts.strFrInterfaceEvaluate)
+        myButton3.BuildControl.SetControl(New Point(480, 365), New Size(100, 23), AnchStyles.BottomRight, InterfaceTexts.strFrInterfaceCancel)
 
         'Add status items
         myStatusStrip1.Items.AddRange(New ToolStripItem() {myToolStripStatusLabel1})
@@ -231,29 +231,29 @@ Partial Public Class FormSecond
         myLinkLabel1 = New myLinkLabel()
         myButton1 = New myButton()
         '********************************************************************************************
-        myPictureBox1.FScs.SetControl(New Point(4, 4), New Size(456, 81), AnchStyles.TopLeftRight)
-        myPictureBox2.FScs.SetControl(New Point(4, 4), New Size(456, 81), AnchStyles.TopLeftRight)
-        myLabel1.FScs.SetControl(New Point(4, 90), New Size(456, 60), AnchStyles.TopLeftRight,
-                                 InterfaceTexts.strFrInterfaceisaproductofMitaBex)
-        myLabel2.FScs.SetControl(New Point(4, 158), New Size(456, 72), AnchStyles.TopLeftRight)
+        myPictureBox1.BuildControl.SetControl(New Point(4, 4), New Size(456, 81), AnchStyles.TopLeftRight)
+        myPictureBox2.BuildControl.SetControl(New Point(4, 4), New Size(456, 81), AnchStyles.TopLeftRight)
+        myLabel1.BuildControl.SetControl(New Point(4, 90), New Size(456, 60), AnchStyles.TopLeftRight,
+                                         InterfaceTexts.strFrInterfaceisaproductofMitaBex)
+        myLabel2.BuildControl.SetControl(New Point(4, 158), New Size(456, 72), AnchStyles.TopLeftRight)
         ' Positions for myLabel4 to myLabel6 are relative to myLabel2, which they are added to; y
         ' 8 to 50 fits inside its 72 pixel height.
-        myLabel4.FScs.SetControl(New Point(0, 8), New Size(456, 12), AnchStyles.TopLeftRight,
-                                 Startup.FrToolGeneralName)
-        myLabel5.FScs.SetControl(New Point(0, 22), New Size(456, 12), AnchStyles.TopLeftRight,
-                                 String.Format("Version {0}", ClassInstances.FSToolGeneral.AppVersion))
-        myLabel7.FScs.SetControl(New Point(0, 36), New Size(456, 12), AnchStyles.TopLeftRight,
-                                 InterfaceTexts.strFrInterfacereleasedate)
-        myLabel6.FScs.SetControl(New Point(0, 50), New Size(456, 12), AnchStyles.TopLeftRight,
-                                 ClassInstances.FSToolGeneral.Copyright)
-        myLabel3.FScs.SetControl(New Point(4, 238), New Size(456, 54), AnchStyles.TopLeftRight)
+        myLabel4.BuildControl.SetControl(New Point(0, 8), New Size(456, 12), AnchStyles.TopLeftRight,
+                                         Startup.FrToolGeneralName)
+        myLabel5.BuildControl.SetControl(New Point(0, 22), New Size(456, 12), AnchStyles.TopLeftRight,
+                                         String.Format("Version {0}", ClassInstances.FSToolGeneral.AppVersion))
+        myLabel7.BuildControl.SetControl(New Point(0, 36), New Size(456, 12), AnchStyles.TopLeftRight,
+                                         InterfaceTexts.strFrInterfacereleasedate)
+        myLabel6.BuildControl.SetControl(New Point(0, 50), New Size(456, 12), AnchStyles.TopLeftRight,
+                                         ClassInstances.FSToolGeneral.Copyright)
+        myLabel3.BuildControl.SetControl(New Point(4, 238), New Size(456, 54), AnchStyles.TopLeftRight)
         '*********
-        myPictureBox2.FScs.SetControl(New Point(4, 321), New Size(456, 4), AnchStyles.TopLeftRight)
+        myPictureBox2.BuildControl.SetControl(New Point(4, 321), New Size(456, 4), AnchStyles.TopLeftRight)
         '*********
-        myLinkLabel1.FScs.SetControl(New Point(153, 305), New Size(50, 12), AnchStyles.TopLeftRight,
-                                     TextsMenu.strFrMenuHomepage)
-        myButton1.FScs.SetControl(New Point(355, 346), New Size(74, 23), AnchStyles.BottomRight,
-                                  InterfaceControlTexts.strFrInterfaceOk)
+        myLinkLabel1.BuildControl.SetControl(New Point(153, 305), New Size(50, 12), AnchStyles.TopLeftRight,
+                                             TextsMenu.strFrMenuHomepage)
+        myButton1.BuildControl.SetControl(New Point(355, 346), New Size(74, 23), AnchStyles.BottomRight,
+                                          InterfaceControlTexts.strFrInterfaceOk)
 
         'some extras
         myLabel2.Controls.Add(myLabel4)
@@ -299,9 +299,9 @@ Partial Public Class FormSecond
         ClientSize = New System.Drawing.Size(400, 300)
         MinimumSize = New Size(400, 300)
         '*******************************************************************************************************
-        myTextbox1.FScs.SetControl(New Point(10, 30), New Size(380, 200), AnchStyles.TopBottomLeftRight)
-        myLinkLabel1.FScs.SetControl(New Point(20, 251), New Size(85, 23), AnchStyles.BottomLeft, InterfaceControlTexts.strFrInterfaceSupport)
-        myButton1.FScs.SetControl(New Point(290, 251), New Size(85, 23), AnchStyles.BottomRight, InterfaceControlTexts.strFrInterfaceOk)
+        myTextbox1.BuildControl.SetControl(New Point(10, 30), New Size(380, 200), AnchStyles.TopBottomLeftRight)
+        myLinkLabel1.BuildControl.SetControl(New Point(20, 251), New Size(85, 23), AnchStyles.BottomLeft, InterfaceControlTexts.strFrInterfaceSupport)
+        myButton1.BuildControl.SetControl(New Point(290, 251), New Size(85, 23), AnchStyles.BottomRight, InterfaceControlTexts.strFrInterfaceOk)
 
 
         myLinkLabel1.Visible = False 'only for tab to focus the Ok button
@@ -331,8 +331,8 @@ Partial Public Class FormSecond
         ClientSize = New Size(700, 600)
         MinimumSize = New Size(600, 500)
         '***************************************************************************************************************
-        myRichTextbox1.FScs.SetControl(New Point(4, 4), New Size(692, 550), AnchStyles.TopBottomLeftRight)
-        myButton1.FScs.SetControl(New Point(600, 564), New Size(75, 23), AnchStyles.BottomRight, InterfaceControlTexts.strFrInterfaceOk)
+        myRichTextbox1.BuildControl.SetControl(New Point(4, 4), New Size(692, 550), AnchStyles.TopBottomLeftRight)
+        myButton1.BuildControl.SetControl(New Point(600, 564), New Size(75, 23), AnchStyles.BottomRight, InterfaceControlTexts.strFrInterfaceOk)
 
         myRichTextbox1.Multiline = True
         myRichTextbox1.ScrollBars = RichTextBoxScrollBars.Both

@@ -15,7 +15,7 @@ Public Class myButton
         End Get
     End Property
 
-    Public FScs As New BuildControl(Me)
+    Public BuildControl As New BuildControl(Me)
 
     Private Sub Button_click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Click
         DoButtonClick()

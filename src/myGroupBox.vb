@@ -13,6 +13,6 @@ Public Class myGroupBox
         End Get
     End Property
 
-    Public FScs As New BuildControl(Me)
+    Public BuildControl As New BuildControl(Me)
 
 End Class

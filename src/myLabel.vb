@@ -9,7 +9,7 @@ Public Class myLabel
         End Get
     End Property
 
-    Public FScs As New BuildControl(Me)
+    Public BuildControl As New BuildControl(Me)
 
     Public Sub New()
         ' Labels size to their text by default; designer settings applied after construction can

@@ -9,7 +9,7 @@ Public Class myLinkLabel
         End Get
     End Property
 
-    Public FScs As New BuildControl(Me)
+    Public BuildControl As New BuildControl(Me)
     Public IsTool As Boolean
     Public ProdName As String
     Public FileName As String

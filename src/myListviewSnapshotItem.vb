@@ -21,7 +21,7 @@ Public Class myListviewSnapshotItem
     End Property
 
     Public CurrentPoint As Point
-    Public FScs As New BuildControl(Me)
+    Public BuildControl As New BuildControl(Me)
     Public DontOrder As Boolean
     Public IsReadOnly As Boolean
     Public Snapshot As MapItem

@@ -1,7 +1,7 @@
 Public Class myPictureBox
 	Inherits PictureBox
 
-	Public FScs As New BuildControl(Me)
+	Public BuildControl As New BuildControl(Me)
 	Private myForm As FormSecond
 
 	Public Overloads ReadOnly Property Form As FormSecond

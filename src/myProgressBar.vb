@@ -1,7 +1,7 @@
 Public Class myProgressBar
 	Inherits ProgressBar
 
-	Public FScs As New BuildControl(Me)
+	Public BuildControl As New BuildControl(Me)
 	Private myForm As FormSecond
 
 	Public Sub New()

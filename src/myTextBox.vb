@@ -1,7 +1,7 @@
 Public Class myTextbox
     Inherits TextBox
 
-	Public FScs As New BuildControl(Me)
+	Public BuildControl As New BuildControl(Me)
 	Private myForm As FormSecond
 
 	Public Sub New()
