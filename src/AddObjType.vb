@@ -5,11 +5,11 @@
 Public Class AddObjType
 
   Public PropName As String
-  Public PopName As String
+  Public PopularName As String
 
-  Sub New(strPropName As String, strPopName As String)
+  Sub New(strPropName As String, strPopularName As String)
     PropName = strPropName
-    PopName = strPopName
+    PopularName = strPopularName
   End Sub
 
 End Class

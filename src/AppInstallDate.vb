@@ -22,11 +22,11 @@ Public Class AppInstallDate
 	End Sub
 
 	''' <summary>
-	''' Stored as QWord. Despite its name, strKeyValue receives the Long made from Date.Now.
+	''' Stored as QWord. numKeyValue receives the Long made from Date.Now.
 	''' </summary>
-	Private Function SetInstalledSubkeyValue(ByVal strKeyValue As Object) As Boolean
+	Private Function SetInstalledSubkeyValue(ByVal numKeyValue As Object) As Boolean
 		Try
-			RegistryKey.OpenBaseKey(hiveFrCurUser, RegistryView.Default).CreateSubKey(strFrRegIsInstalled).SetValue(strFrCheckInstalled, strKeyValue, RegistryValueKind.QWord)
+			RegistryKey.OpenBaseKey(hiveFrCurUser, RegistryView.Default).CreateSubKey(strFrRegIsInstalled).SetValue(strFrCheckInstalled, numKeyValue, RegistryValueKind.QWord)
 			Return True
 		Catch ex As Exception
 			Dim objErCon As New ErrControl(ex)

@@ -86,12 +86,12 @@ Public Class BuildControl
         Control.Font = New Drawing.Font(SystemFonts.strFrFontSansSerif, 8.25!, sFontStyle, GraphicsUnit.Point, CType(0, Byte))
     End Sub
     ''' <summary>
-    ''' Despite its name, sFontStyle is a Font and is assigned as given, with no new Font built.
+    ''' The Font is assigned as given, with no new Font built.
     ''' </summary>
-    Public Sub SetControl(sLoc As Drawing.Point, sSiz As Drawing.Size, sAnc As AnchorStyles, sFontStyle As Drawing.Font)
+    Public Sub SetControl(sLoc As Drawing.Point, sSiz As Drawing.Size, sAnc As AnchorStyles, sFont As Drawing.Font)
         Control.Location = New Drawing.Point(sLoc.X, sLoc.Y)
         Control.Size = New Drawing.Size(sSiz.Width, sSiz.Height)
         Control.Anchor = sAnc
-        Control.Font = sFontStyle
+        Control.Font = sFont
     End Sub
 End Class

@@ -324,7 +324,7 @@ Partial Public Class MapItem
           ' PropName is lowercased before the comparison, but ObjCategory is not. If no key
           ' matches, Type stays Nothing and the search repeats on every read.
           If mObjFrType.PropName.ToLowerInvariant <> ObjCategory Then Continue For
-          myType = mObjFrType.PopName
+          myType = mObjFrType.PopularName
           Exit For
         Next
       End If

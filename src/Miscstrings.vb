@@ -126,10 +126,7 @@ Module MiscStrings
 	Friend strFrMiscSpacePercentage As String = " %"
 	Friend strFrMiscWinntDPDS As String = "WinNT://"
 	Friend strFrMiscwinntDPDSbuiltinSlash As String = "WinNT://builtin/"
-	''' <summary>
-	''' Begins with a comma despite its name.
-	''' </summary>
-	Friend strFrMiscSpaceComputer As String = ",computer"
+	Friend strFrMiscCommaComputer As String = ",computer"
 	Friend strFrMiscSlashAudioSlash As String = "/audio/"
 	Friend strFrMiscSlashTextSlash As String = "/text/"
 	Friend strFrMiscUsers As String = "Users"

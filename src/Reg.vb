@@ -89,13 +89,13 @@ Public Class Reg
 	End Function
 
 	''' <summary>
-	''' strKey is the subkey path and strSubkey is the value name. Check the subkey first: a missing
-	''' one throws here, so the error is shown as well as False returned.
+	''' Check the subkey first: a missing one throws here, so the error is shown as well as False
+	''' returned.
 	''' </summary>
-	Public Shared Function SubkeyValueExists(ByVal strComputer As String, ByVal sRegHive As RegistryHive, ByVal strKey As String, ByVal strSubkey As String) As Boolean
+	Public Shared Function SubkeyValueExists(ByVal strComputer As String, ByVal sRegHive As RegistryHive, ByVal strSubKey As String, ByVal strKey As String) As Boolean
 		Dim resultObject As Object
 		Try
-			resultObject = RegistryKey.OpenBaseKey(sRegHive, RegistryView.Default).OpenSubKey(strKey).GetValue(strSubkey)
+			resultObject = RegistryKey.OpenBaseKey(sRegHive, RegistryView.Default).OpenSubKey(strSubKey).GetValue(strKey)
 			If resultObject Is Nothing Then Exit Try
 			Return True
 		Catch ex As Exception
