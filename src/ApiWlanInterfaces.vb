@@ -55,7 +55,7 @@ Partial Public Class ApiWlanInterfaces
       Dim DataPtr As IntPtr
       If WindowsApi.WlanQueryInterface(WLANhandle, _
           InfoList.wlanArray(i).InterfaceGuid, WindowsApi.WLAN_INTF_OPCODE.wlan_intf_opcode_autoconf_enabled, _
-          IntPtr.Zero, DataSize, DataPtr, IntPtr.Zero) = 0 Then
+          IntPtr.Zero, DataSize, DataPtr, IntPtr.Zero) = ERROR_SUCCESS Then
         WindowsApi.WlanFreeMemory(DataPtr)
 
         ' Select Case True takes the first flag that is True, so boolFrAllWifi wins over the other

@@ -29,7 +29,7 @@ Public Class GetSnapshotItems
             Return
         End If
 
-        WlanRegisterNotification(FSMustHave.WLANhandle, 65535, False, CallBack, IntPtr.Zero, IntPtr.Zero, WLAN_NOTIFICATION_SOURCE.All)
+        WlanRegisterNotification(FSMustHave.WLANhandle, WLAN_NOTIFICATION_SOURCE_ALL, False, CallBack, IntPtr.Zero, IntPtr.Zero, WLAN_NOTIFICATION_SOURCE.All)
     End Sub
 
     Sub Handle()
@@ -218,7 +218,7 @@ Public Class GetSnapshotItems
                 ' Cleared before unregistering so a callback already in progress does not start
                 ' another scan.
                 boolWaitToSend = False
-                WlanRegisterNotification(FSMustHave.WLANhandle, 0, False, Nothing, IntPtr.Zero, IntPtr.Zero, WLAN_NOTIFICATION_SOURCE.None)
+                WlanRegisterNotification(FSMustHave.WLANhandle, WLAN_NOTIFICATION_SOURCE.None, False, Nothing, IntPtr.Zero, IntPtr.Zero, WLAN_NOTIFICATION_SOURCE.None)
             End If
         End If
         Me.disposedValue = True

@@ -125,16 +125,16 @@ Public Class MustHave
 
         BitTypeHasBeenAsked = True
 
-        ' IntPtr is 4 bytes in a 32-bit process and 8 in a 64-bit one, so the case value is 0 or
-        ' 4. This reports the process, not the OS, so a 32-bit build on 64-bit Windows gives
-        ' IsX86. Any other size leaves both flags False.
-        Select Case (Marshal.SizeOf(GetType(IntPtr)) - 4)
+        ' IntPtr is 4 bytes in a 32-bit process and 8 in a 64-bit one. This reports the process,
+        ' not the OS, so a 32-bit build on 64-bit Windows gives IsX86. Any other size leaves both
+        ' flags False.
+        Select Case Marshal.SizeOf(GetType(IntPtr))
 
-            Case 0
+            Case 4
                 myIsX86 = True
                 Exit Sub
 
-            Case 4
+            Case 8
                 myIsX64 = True
                 Exit Sub
 
@@ -431,12 +431,12 @@ Public Class OsVersion
     Private Function GetVersion() As Integer
         Dim c As Integer
         Dim retval As Integer
-        ' PlatformID values: 0 is Win32S, 1 is Win32Windows (95, 98, ME) and 2 is Win32NT.
+        ' Win32Windows is 95, 98 and ME.
         c = CInt(Environment.OSVersion.Platform)
         Select Case (c)
-            Case 0
+            Case PlatformID.Win32S
                 retval = OStypes.Win31
-            Case 1
+            Case PlatformID.Win32Windows
                 ' A minor other than 0, 10 or 90 leaves retval at 0 (WinLow).
                 c = Environment.OSVersion.Version.Minor
                 If c = 0 Then
@@ -448,17 +448,17 @@ Public Class OsVersion
                 If c = 90 Then
                     retval = OStypes.WinME
                 End If
-            Case 2
+            Case PlatformID.Win32NT
                 c = Environment.OSVersion.Version.Major
                 ' Major 3 is NT 3.51, 4 is NT 4.0, 5 is 2000, XP or 2003, and 6 is Vista through
                 ' 8.1. Major 10 falls to WinHigh. An unknown minor under 5 or 6 gives WinLow,
                 ' which makes IsSwitchUser False.
-                Select Case (c - 3)
-                    Case 0
+                Select Case (c)
+                    Case 3
                         retval = OStypes.NT351
-                    Case 1
+                    Case 4
                         retval = OStypes.NT40
-                    Case 2
+                    Case 5
                         c = Environment.OSVersion.Version.Minor
                         Select Case (c)
                             Case 0
@@ -468,7 +468,7 @@ Public Class OsVersion
                             Case 2
                                 retval = OStypes.Win2k3
                         End Select
-                    Case 3
+                    Case 6
                         c = Environment.OSVersion.Version.Minor
                         Select Case (c)
                             Case 0
