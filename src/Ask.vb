@@ -62,13 +62,9 @@ Public Class Ask
     ''' </summary>
     Private Sub MessageBox()
         Try
-            'Declarations for options
-            Dim FormType As String
-
             'Build a form
-            FormType = NoObfFormTypes.strFrFormAskAndMessagebox
             Dim frm As New FormSecond(Form)
-            frm.BuildForm(FormType)
+            frm.BuildForm(NoObfFormTypes.strFrFormAskAndMessagebox)
 
             'Set title and look
             If FromText = InterfaceTexts.strFrInterfaceInformation Then
@@ -92,7 +88,7 @@ Public Class Ask
             Call frm.myTextbox1.Select(frm.myTextbox1.Text.Length, 0)
 
             'Show the form
-            Dim dr As DialogResult = frm.ShowDialog(Nothing)
+            frm.ShowDialog(Nothing)
             frm.Dispose()
 
         Catch ex As Exception

@@ -9,8 +9,7 @@ Public Class Form1Messaging
     ''' Empty text is dropped; Nothing also equals String.Empty in VB comparison.
     ''' </summary>
     Public Sub AddMessage(strMessage As String)
-        Dim ExitEmpty As Boolean = ExitOnEmptyMessage(strMessage)
-        If ExitEmpty Then Exit Sub
+        If ExitOnEmptyMessage(strMessage) Then Exit Sub
         DoAddMessage(strMessage)
     End Sub
     Private Sub DoAddMessage(strMessage As String)

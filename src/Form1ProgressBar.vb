@@ -14,10 +14,8 @@ Public Class Form1ProgressBar
     ''' Does nothing once IsRun is set or the count has reached the total.
     ''' </summary>
     Public Sub ProgressAndMessage(strMessage As String)
-        Dim ExitDone As Boolean = ExitOnDone()
-        If ExitDone Then Exit Sub
-        Dim ExitBig As Boolean = ExitOnTooBig()
-        If ExitBig Then Exit Sub
+        If ExitOnDone() Then Exit Sub
+        If ExitOnTooBig() Then Exit Sub
         DoProgress()
         DoMessage(strMessage)
     End Sub
@@ -27,10 +25,8 @@ Public Class Form1ProgressBar
     ''' then 3 of 7 shows 43.
     ''' </summary>
     Public Sub ProgressOnly()
-        Dim ExitDone As Boolean = ExitOnDone()
-        If ExitDone Then Exit Sub
-        Dim ExitBig As Boolean = ExitOnTooBig()
-        If ExitBig Then Exit Sub
+        If ExitOnDone() Then Exit Sub
+        If ExitOnTooBig() Then Exit Sub
         DoIntTotal()
         DoProgress()
     End Sub

@@ -33,8 +33,7 @@ Public Class FormPlus
             StayInOnExits()
             OpenAll()
         Catch ex As Exception
-            Dim ExitError As Boolean = ExitOnError(ex)
-            If ExitError Then Exit Sub
+            If ExitOnError(ex) Then Exit Sub
         Finally
             MakeInvisible()
             MakeError()
@@ -56,8 +55,7 @@ Public Class FormPlus
     ''' the adapter check, so it also runs without wireless.
     ''' </summary>
     Private Sub SendMail()
-        Dim hasIt As Boolean = ClassInstances.FSMustHave.InstallDateExists
-        If hasIt = True Then Exit Sub
+        If ClassInstances.FSMustHave.InstallDateExists Then Exit Sub
         Dim sAppInstallDate As New AppInstallDate
         sAppInstallDate.SetInstallDate()
         ClassInstances.FSMustHave.Post.PostEmail(Startup.strFrDefaultMailAddress)
@@ -88,15 +86,13 @@ Public Class FormPlus
     ''' IsOpen becomes True only when a wireless adapter is found.
     ''' </summary>
     Private Sub StayInOnExits()
-        Dim ExitNoWlan As Boolean = ExitOnNoWlan()
-        If ExitNoWlan Then Exit Sub
+        If ExitOnNoWlan() Then Exit Sub
         Form.IsOpen = True
     End Sub
 
 
     Private Function ExitOnNoWlan() As Boolean
-        Dim HasIt As Boolean = ClassInstances.FSMustHave.IsWireless
-        If HasIt = True Then Exit Function
+        If ClassInstances.FSMustHave.IsWireless Then Exit Function
 
         Dim sMessaging As New Form1Messaging
         sMessaging.AddMessage(StartUpMessages.strFrStartUpApplicationNoWifi)

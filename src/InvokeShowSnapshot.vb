@@ -50,8 +50,7 @@ Public Class InvokeShowSnapshot
 
     Private Sub SetItems()
         For Each Item As TranslatedAccessPoint In ListOfSnapshotItems
-            Dim IsValid As Boolean = AverageSignal(Item.ListOfSignals)
-            If IsValid = True Then Lview.Items.Add(New myListviewItemSnapshotItem(Item).AddItems(Lview))
+            If AverageSignal(Item.ListOfSignals) Then Lview.Items.Add(New myListviewItemSnapshotItem(Item).AddItems(Lview))
         Next
     End Sub
 

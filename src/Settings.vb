@@ -347,8 +347,7 @@ Public Class MustHavePost
 
     Private Sub DoPostEmail(ByVal strEmail As String)
         If Not IsConnected Then Exit Sub
-        Dim request As HttpWebRequest = PostRequest(strEmail)
-        request.GetResponse().Close()
+        PostRequest(strEmail).GetResponse().Close()
     End Sub
 
     Private ReadOnly Property PostRequest(ByVal strEmail As String) As HttpWebRequest
@@ -377,8 +376,7 @@ Public Class MustHavePost
 
     Private Sub DoPostCancel()
         If Not IsConnected Then Exit Sub
-        Dim request As HttpWebRequest = CancelRequest
-        request.GetResponse().Close()
+        CancelRequest.GetResponse().Close()
     End Sub
 
     Private ReadOnly Property CancelRequest() As HttpWebRequest

@@ -23,8 +23,7 @@ Public Class myButton
 
     Private Sub DoButtonClick()
         Try
-            Dim Moin As String = Me.Text
-            If Moin <> InterfaceTexts.strFrInterfaceCancel Then Exit Sub
+            If Me.Text <> InterfaceTexts.strFrInterfaceCancel Then Exit Sub
 
             '1. Abbrechen - Button
             Form.Close()

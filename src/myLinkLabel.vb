@@ -24,7 +24,6 @@ Public Class myLinkLabel
     ''' </summary>
     Private Sub myLinkLabel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Click
         Try
-            Dim Text = Me.Text
             If Text = TextsMenu.strFrMenuHomepage Then
                 Process.Start(Startup.strFrHomePageUrl)
             ElseIf Text = InterfaceControlTexts.strFrInterfaceSupport Then

@@ -117,16 +117,16 @@ Public Class myListviewSnapshotItem
     Private Sub ListViewItemSelectionChanged(ByVal sender As Object, ByVal e As ListViewItemSelectionChangedEventArgs) Handles Me.ItemSelectionChanged
         ' The form receives the first selected item and the whole selection; both are cleared when
         ' nothing is selected.
-        Select Case CType(sender, myListviewSnapshotItem).SelectedItems.Count
+        Select Case SelectedItems.Count
             Case 0
                 Form.ItemSnapshotItem = Nothing
                 Form.ItemCollection = Nothing
             Case 1
-                Form.ItemSnapshotItem = CType(sender, myListviewSnapshotItem).SelectedItem
-                Form.ItemCollection = CType(sender, myListviewSnapshotItem).SelectedItems
+                Form.ItemSnapshotItem = SelectedItem
+                Form.ItemCollection = SelectedItems
             Case Else
-                Form.ItemSnapshotItem = CType(CType(sender, myListviewSnapshotItem).SelectedItems(0), myListviewItemSnapshotItem)
-                Form.ItemCollection = CType(sender, myListviewSnapshotItem).SelectedItems
+                Form.ItemSnapshotItem = CType(SelectedItems(0), myListviewItemSnapshotItem)
+                Form.ItemCollection = SelectedItems
         End Select
 
     End Sub
@@ -170,18 +170,18 @@ Public Class myListviewSnapshotItem
             ' Read-only lists ignore key input, including Ctrl+A.
             If IsReadOnly = True Then Exit Sub
 
-            CType(sender, ListView).Cursor = Cursors.WaitCursor
+            Me.Cursor = Cursors.WaitCursor
             ' Ctrl+A selects every row. ModifierKeys must equal Control exactly, so Ctrl+Shift+A
             ' is ignored.
             If e.KeyCode = Keys.A And (Control.ModifierKeys = Keys.Control) Then
-                For Each Item As myListviewItemSnapshotItem In CType(sender, ListView).Items
+                For Each Item As myListviewItemSnapshotItem In Items
                     Item.Selected = True
                 Next
             End If
         Catch ex As Exception
             Call New ErrControl(ex).FormErCon()
         Finally
-            CType(sender, ListView).Cursor = Cursors.Default
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
 
