@@ -57,7 +57,7 @@ Partial Public Class ApiWlanNetworks
                 myOutput =
                              WlanGetAvailableNetworkList(WLANhandle, _
                                                          AdapterGuid, _
-                                                         1, _
+                                                         SystemConstants.WLAN_AVAILABLE_NETWORK_INCLUDE_ALL_ADHOC_PROFILES, _
                                                          IntPtr.Zero, _
                                                          Ptr)
             End If
