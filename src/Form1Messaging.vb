@@ -1,5 +1,3 @@
-#Region "Messages"
-#End Region
 Public Class Form1Messaging
     Private Form As Form1
     Public Sub New()

@@ -1,5 +1,3 @@
-#Region "ProgressBar"
-#End Region
 ''' <summary>
 ''' The counters and IsRun are Shared, so every new instance continues the same startup run on the
 ''' default Form1.
