@@ -7,8 +7,8 @@ Partial Public Class ApiWlanBSentry
     Dim Data As AddNetworkEntry
     Dim NewList As List(Of AddBSSentry)
     Dim AdapterGuid As Guid
-    Dim myAvailableNetworkList As WLAN_BSS_LIST
-    Dim AvailableNetworkListAsked As Boolean
+    Dim myBssList As WLAN_BSS_LIST
+    Dim BssListAsked As Boolean
     Dim myOutput As Integer = -1
 
 
@@ -40,8 +40,8 @@ Partial Public Class ApiWlanBSentry
     End Sub
 
     Private Sub NetworkBssList()
-        For i As Integer = 0 To AvailableNetworkList.dwNumberOfItems - 1
-            NetworkBss(AvailableNetworkList.wlanArray(i))
+        For i As Integer = 0 To BssList.dwNumberOfItems - 1
+            NetworkBss(BssList.wlanArray(i))
         Next
     End Sub
     ''' <summary>
@@ -92,13 +92,13 @@ Partial Public Class ApiWlanBSentry
     Private Function ExitOnOutput() As Boolean
         Return (Not Output = WLANapiReturn.ERROR_SUCCESS)
     End Function
-    Private ReadOnly Property AvailableNetworkList() As WLAN_BSS_LIST
+    Private ReadOnly Property BssList() As WLAN_BSS_LIST
         Get
-            If AvailableNetworkListAsked = False Then
-                AvailableNetworkListAsked = True
-                myAvailableNetworkList = New WLAN_BSS_LIST(Ptr)
+            If BssListAsked = False Then
+                BssListAsked = True
+                myBssList = New WLAN_BSS_LIST(Ptr)
             End If
-            Return myAvailableNetworkList
+            Return myBssList
         End Get
     End Property
 End Class

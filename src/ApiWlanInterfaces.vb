@@ -6,7 +6,7 @@ Partial Public Class ApiWlanInterfaces
   Private ListOfInfo As New List(Of AddInterfaceEntry)
   Private Const ERROR_SUCCESS As UInt32 = 0
 
-  Private InfoListListAsked As Boolean
+  Private InfoListAsked As Boolean
   Private myInfoList As WindowsApi.WLAN_INTERFACE_INFO_LIST
   ''' <summary>
   ''' -1 marks that enumeration has not run yet; Output caches the first return code, so
@@ -113,8 +113,8 @@ Partial Public Class ApiWlanInterfaces
 
   Private ReadOnly Property InfoList As WindowsApi.WLAN_INTERFACE_INFO_LIST
     Get
-      If InfoListListAsked = False Then
-        InfoListListAsked = True
+      If InfoListAsked = False Then
+        InfoListAsked = True
         myInfoList = New WindowsApi.WLAN_INTERFACE_INFO_LIST(Ptr)
       End If
       Return myInfoList

@@ -7,8 +7,8 @@ Partial Public Class ApiWlanMac
     Dim Data As AddBSSentry
     Dim AdapterGuid As Guid
     Dim Mac As String
-    Dim myAvailableNetworkList As WLAN_BSS_LIST
-    Dim AvailableNetworkListAsked As Boolean
+    Dim myBssList As WLAN_BSS_LIST
+    Dim BssListAsked As Boolean
     Dim myOutput As Integer = -1
 
 
@@ -42,11 +42,11 @@ Partial Public Class ApiWlanMac
     Private Sub NetworkBssList()
         ' The loop count comes from the returned list. Each pass overwrites Mac, so the value
         ' returned comes from the last entry.
-        For i As Integer = 0 To AvailableNetworkList.dwNumberOfItems - 1
+        For i As Integer = 0 To BssList.dwNumberOfItems - 1
             Dim myConversions As New Conversions
             ' Lowercasing happens before Replace. Replace with Start 1 and Count 1 removes only
             ' the first separator, and the others remain.
-            Mac = Replace(myConversions.ConvertGuidToOctetString(AvailableNetworkList.wlanArray(i).dot11Bssid.ucDot11MacAddress,
+            Mac = Replace(myConversions.ConvertGuidToOctetString(BssList.wlanArray(i).dot11Bssid.ucDot11MacAddress,
                                                                  SymbolsCharacter.strFrCharDoublePoint) _
                                                                       .ToLowerInvariant(),
                           SymbolsCharacter.strFrCharDoublePoint,
@@ -84,13 +84,13 @@ Partial Public Class ApiWlanMac
     Private Function ExitOnOutput() As Boolean
         Return (Not Output = WLANapiReturn.ERROR_SUCCESS)
     End Function
-    Private ReadOnly Property AvailableNetworkList() As WLAN_BSS_LIST
+    Private ReadOnly Property BssList() As WLAN_BSS_LIST
         Get
-            If AvailableNetworkListAsked = False Then
-                AvailableNetworkListAsked = True
-                myAvailableNetworkList = New WLAN_BSS_LIST(Ptr)
+            If BssListAsked = False Then
+                BssListAsked = True
+                myBssList = New WLAN_BSS_LIST(Ptr)
             End If
-            Return myAvailableNetworkList
+            Return myBssList
         End Get
     End Property
 End Class

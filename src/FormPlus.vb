@@ -14,10 +14,10 @@ Public Class FormPlus
     End Sub
 
     Private Sub AddHandlers()
-        AddHandler Me.Form.Button1.Click, AddressOf MailError
+        AddHandler Me.Form.Button1.Click, AddressOf ButtonOk
     End Sub
 
-    Private Sub MailError(sender As Object, e As EventArgs)
+    Private Sub ButtonOk(sender As Object, e As EventArgs)
         Me.Form.Close()
     End Sub
 

@@ -184,18 +184,18 @@ Public Class GetSnapshotItems
     ''' access point seen in 3 of 5 scans ends with 3 values in each list.
     ''' </summary>
     Private Function ListContains(sItem As AddBSSentry) As Boolean
-        Dim boolISthere As Boolean
+        Dim boolIsThere As Boolean
         For Each Netitem In ListOfSnapshotItems
             ' MACs are matched case-insensitively, so differently cased strings merge into one
             ' entry.
             If Netitem.Mac.ToLowerInvariant = sItem.Mac.ToLowerInvariant Then
                 Netitem.ListOfSignals.Add(sItem.LinkQuality)
                 Netitem.ListOfRSSIs.Add(sItem.RSSI)
-                boolISthere = True
+                boolIsThere = True
                 Exit For
             End If
         Next
-        Return boolISthere
+        Return boolIsThere
     End Function
 
     '************************************************************************************

@@ -101,7 +101,7 @@ Public Class myListviewSnapshotItem
         Return tItem
     End Function
 
-    Public Sub RemoveSelectedLitems()
+    Public Sub RemoveSelectedItems()
         Try
             BeginUpdate()
             For Each Item As myListviewItemSnapshotItem In SelectedItems
