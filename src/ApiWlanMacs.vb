@@ -4,14 +4,14 @@
 Public Class ApiWlanMacs
     Dim WLANhandle As IntPtr
     Dim WLANadapter As AddInterfaceEntry
-    Dim ListofSSIDs As List(Of AddBSSentry)
+    Dim ListOfBSSentries As List(Of AddBSSentry)
     Dim AdapterGuid As Guid
 
-    Sub New(ByVal sWLANhandle As IntPtr, ByVal sWLANadapter As AddInterfaceEntry, ByVal sListofSSIDs As List(Of AddBSSentry))
+    Sub New(ByVal sWLANhandle As IntPtr, ByVal sWLANadapter As AddInterfaceEntry, ByVal sListOfBSSentries As List(Of AddBSSentry))
         MyBase.New()
         WLANhandle = sWLANhandle
         WLANadapter = sWLANadapter
-        ListofSSIDs = sListofSSIDs
+        ListOfBSSentries = sListOfBSSentries
         AdapterGuid = sWLANadapter.Guid
     End Sub
 
@@ -19,16 +19,16 @@ Public Class ApiWlanMacs
         Try
             If ExitOnWlan() Then Exit Try
             If ExitOnAdapter() Then Exit Try
-            GetMacsAndQualities()
+            GetMacs()
         Catch ex As Exception
             Dim myErrControl As New ErrControl(ex)
             myErrControl.FormErCon()
         End Try
-        Return ListofSSIDs
+        Return ListOfBSSentries
     End Function
 
-    Private Sub GetMacsAndQualities()
-        For Each myItem As AddBSSentry In ListofSSIDs
+    Private Sub GetMacs()
+        For Each myItem As AddBSSentry In ListOfBSSentries
             ' Reading Mac first runs the entry's own lazy conversion. So the extra BSS query runs
             ' only if that conversion yields Nothing.
             If myItem.Mac Is Nothing Then

@@ -19,14 +19,14 @@ Public Class ApiWlanScanItems
         Try
             If ExitOnWlan() Then Exit Try
             If ExitOnAdapter() Then Exit Try
-            GetMacsAndQualities()
+            ScanItems()
         Catch ex As Exception
             Dim myErrControl As New ErrControl(ex)
             myErrControl.FormErCon()
         End Try
     End Sub
 
-    Private Sub GetMacsAndQualities()
+    Private Sub ScanItems()
         For Each myItem As AddNetworkEntry In ListofSSIDs
             ' Each item's own adapter is passed on, while the guards only checked the
             ' constructor's adapter. The per-item results are not collected here.
